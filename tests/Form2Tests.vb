@@ -29,6 +29,7 @@ Public Class Form2Tests
     Private shown As Integer
 
     Public Sub New()
+        ' The program's start makes the list folder; these tests make Form2 without it.
         IO.Directory.CreateDirectory(am.amlDir)
         form.Show()
         answerer.Start()
