@@ -47,8 +47,9 @@ Public Class Form2
 
     Private Sub SaveAsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsMenu.Click
 
-        file = InputBox("保存するファイル名を入力してください。", soft)
-        file = amlDir & file & ".aml"
+        Dim tmp As String = InputBox("保存するファイル名を入力してください。", soft)
+        If tmp = "" Then Exit Sub
+        file = amlDir & tmp & ".aml"
         Save_Core()
 
     End Sub
@@ -63,6 +64,7 @@ Public Class Form2
         If Not IsNumeric(tmp) Then Exit Sub
 
         ListView1.SelectedItems(0).SubItems(1).Text = tmp
+        Modified = True
 
     End Sub
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
@@ -96,6 +98,7 @@ Public Class Form2
             .SelectedItems(0).Remove()
             .Items.Insert(row + 1, cols)
             .Items(row + 1).Focused = True
+            Modified = True
         End With
 
     End Sub
@@ -113,6 +116,7 @@ Public Class Form2
             .SelectedItems(0).Remove()
             .Items.Insert(row - 1, cols)
             .Items(row - 1).Focused = True
+            Modified = True
         End With
 
     End Sub
@@ -189,6 +193,7 @@ Public Class Form2
         If FileName <> "待機します" Then FileName = IO.Path.GetFileName(FileName)
         Dim lvi As New ListViewItem(FileName, 0)
         lvi.SubItems.Add(value)
+        Modified = True
         If ListView1.Items.Count = 0 Then
             ListView1.Items.Add(lvi)
             Exit Sub
@@ -239,6 +244,7 @@ Public Class Form2
                    Err.Description, MsgBoxStyle.Exclamation, soft)
         End Try
         FileClose()
+        Modified = False
     End Sub
 
     Private Sub Save_Core()
@@ -252,13 +258,13 @@ Public Class Form2
             For i = 0 To ListView1.Items.Count - 1
                 WriteLine(1, ListView1.Items(i).Text, ListView1.Items(i).SubItems(1).Text)
             Next
+            Modified = False
         Catch ex As Exception
             MsgBox("エラー：ファイルの保存" & vbCrLf & _
                    Err.Description, MsgBoxStyle.Exclamation Or MsgBoxStyle.MsgBoxSetForeground, soft)
         Finally
             ' FileClose with no argument closes every open file number, not only 1.
             FileClose()
-            Modified = False
         End Try
 
     End Sub
@@ -276,6 +282,8 @@ Public Class Form2
             Else
                 SaveAsMenu.PerformClick()
             End If
+            ' A save that failed or was cancelled keeps the changes and the caller aborts.
+            If Modified Then Return False
         End If
         Modified = False
         Return True

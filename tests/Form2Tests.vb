@@ -95,7 +95,7 @@ Public Class Form2Tests
     <Fact>
     Public Sub NewClearsTheList()
         AddWait("5")
-        Answering(AddressOf form.NewButton.PerformClick)
+        Answering(AddressOf form.NewButton.PerformClick, "No")
         Assert.Empty(Rows())
     End Sub
 
@@ -111,15 +111,18 @@ Public Class Form2Tests
         Drop("walk.amf", "many", "OK")
         Drop("walk.txt", "OK")
         Assert.Equal({"walk.amf=3"}, Rows())
+        Answering(AddressOf form.NewButton.PerformClick, "No")
     End Sub
 
     <Fact>
     Public Sub EditSetsTheSelectedRowsValueOnlyToANumber()
         AddWait("5", "6")
+        Answering(AddressOf form.SaveAsMenu.PerformClick, "test")
         SelectRow(1)
         Answering(AddressOf form.ReEditButton.PerformClick, "7")
         Answering(AddressOf form.ReEditButton.PerformClick, "later")
         Assert.Equal({"待機します=5", "待機します=7"}, Rows())
+        Answering(AddressOf form.NewButton.PerformClick, "No")
     End Sub
 
     <Fact>
@@ -136,6 +139,7 @@ Public Class Form2Tests
     <Fact>
     Public Sub UpAndDownMoveTheSelectedRowWithinTheList()
         AddWait("1", "2", "3")
+        Answering(AddressOf form.SaveAsMenu.PerformClick, "test")
         SelectRow(0)
         Answering(AddressOf form.ItemUpButton.PerformClick)
         Answering(AddressOf form.ItemDownButton.PerformClick)
@@ -144,6 +148,7 @@ Public Class Form2Tests
         Assert.Equal({"待機します=2", "待機します=3", "待機します=1"}, Rows())
         Answering(AddressOf form.ItemUpButton.PerformClick)
         Assert.Equal({"待機します=2", "待機します=1", "待機します=3"}, Rows())
+        Answering(AddressOf form.NewButton.PerformClick, "No")
     End Sub
 
     <Fact>
@@ -159,6 +164,7 @@ Public Class Form2Tests
         Assert.Equal({"walk.amf=3", "待機します=5"}, Rows())
         Assert.True(form.ConfigMsgMenu.Checked)
         Assert.False(form.ConfigLoopMenu.Checked)
+        Answering(AddressOf form.NewButton.PerformClick)
     End Sub
 
     <Fact>
@@ -170,7 +176,9 @@ Public Class Form2Tests
     End Sub
 
     <Fact>
-    Public Sub SaveWritesOverTheOpenFileOrGoesOnToSaveAs()
+    Public Sub SaveWritesOverTheOpenFileOrGoesOnToSaveAsWhichNeedsAName()
+        Answering(AddressOf form.SaveMenu.PerformClick, "")
+        Assert.False(IO.File.Exists(am.amlDir & ".aml"))
         Answering(AddressOf form.SaveMenu.PerformClick, "test")
         AddWait("5")
         Answering(AddressOf form.SaveMenu.PerformClick)
@@ -183,6 +191,7 @@ Public Class Form2Tests
         SelectRow(1)
         Answering(AddressOf form.DeleteButton.PerformClick)
         Answering(AddressOf form.Close, "Cancel")
+        Answering(AddressOf form.Close, "Yes", "")
         Assert.True(form.Visible)
         Answering(AddressOf form.OpenButton.PerformClick, "Yes", "test", saved)
         Assert.Equal({"待機します=5"}, Rows())
