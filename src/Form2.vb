@@ -121,7 +121,7 @@ Public Class Form2
 
     End Sub
 
-    Private Sub Form1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListView1.DragDrop
+    Private Sub ListView1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListView1.DragDrop
 
         Dim files As Object = e.Data.GetData(DataFormats.FileDrop)
         ' Only the first dropped item is used.
@@ -151,7 +151,7 @@ Public Class Form2
 
     End Sub
 
-    Private Sub Form1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListView1.DragEnter
+    Private Sub ListView1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListView1.DragEnter
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             ' Only file drops are accepted. Everything else shows the no-drop cursor.
