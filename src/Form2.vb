@@ -20,7 +20,6 @@ Public Class Form2
     End Sub
 
     Private Sub OpenButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenButton.Click
-        Dim result() As String = New String(1) {}
         If Not Modified_Check() Then Exit Sub
         rlt = OpenFileDialog1.ShowDialog()
         If rlt = Windows.Forms.DialogResult.Cancel Then Exit Sub
