@@ -30,7 +30,7 @@ Partial Class Form2
         Me.SaveMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveAsMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.LoopButton = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.OptionButton = New System.Windows.Forms.ToolStripDropDownButton()
         Me.ConfigMsgMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ConfigLoopMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ItemDownButton = New System.Windows.Forms.ToolStripButton()
@@ -54,7 +54,7 @@ Partial Class Form2
         'ToolStrip1
         '
         Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewButton, Me.OpenButton, Me.SaveButton, Me.ToolStripSeparator1, Me.LoopButton, Me.ItemDownButton, Me.ItemUpButton, Me.DeleteButton, Me.ReEditButton, Me.AddWaitButton})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewButton, Me.OpenButton, Me.SaveButton, Me.ToolStripSeparator1, Me.OptionButton, Me.ItemDownButton, Me.ItemUpButton, Me.DeleteButton, Me.ReEditButton, Me.AddWaitButton})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
@@ -108,16 +108,16 @@ Partial Class Form2
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 41)
         '
-        'LoopButton
+        'OptionButton
         '
-        Me.LoopButton.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConfigMsgMenu, Me.ConfigLoopMenu})
-        Me.LoopButton.Image = My.Resources.Resources.applications_16
-        Me.LoopButton.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.LoopButton.Name = "LoopButton"
-        Me.LoopButton.Size = New System.Drawing.Size(81, 38)
-        Me.LoopButton.Text = "オプション"
-        Me.LoopButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
-        Me.LoopButton.ToolTipText = "オプション"
+        Me.OptionButton.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConfigMsgMenu, Me.ConfigLoopMenu})
+        Me.OptionButton.Image = My.Resources.Resources.applications_16
+        Me.OptionButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.OptionButton.Name = "OptionButton"
+        Me.OptionButton.Size = New System.Drawing.Size(81, 38)
+        Me.OptionButton.Text = "オプション"
+        Me.OptionButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.OptionButton.ToolTipText = "オプション"
         '
         'ConfigMsgMenu
         '
@@ -274,7 +274,7 @@ Partial Class Form2
     Friend WithEvents SaveMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SaveAsMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents LoopButton As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents OptionButton As System.Windows.Forms.ToolStripDropDownButton
     Friend WithEvents ConfigMsgMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ConfigLoopMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ListView1 As System.Windows.Forms.ListView
