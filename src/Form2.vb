@@ -85,7 +85,7 @@ Public Class Form2
     Private Sub ItemDownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemDownButton.Click
         With ListView1
             Dim row As Integer
-            Dim cols As ListViewItem
+            Dim item As ListViewItem
             If .Items.Count = 0 Then Exit Sub
             If .SelectedItems.Count = 0 Then Exit Sub
             ' The last row cannot move down, which keeps row + 1 within range for Insert.
@@ -93,9 +93,9 @@ Public Class Form2
             ' The index must be captured before Remove, since a removed item no longer has a
             ' position in the list.
             row = .SelectedItems(0).Index
-            cols = .SelectedItems(0)
+            item = .SelectedItems(0)
             .SelectedItems(0).Remove()
-            .Items.Insert(row + 1, cols)
+            .Items.Insert(row + 1, item)
             .Items(row + 1).Focused = True
             Modified = True
         End With
@@ -105,15 +105,15 @@ Public Class Form2
     Private Sub ItemUpButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemUpButton.Click
         With ListView1
             Dim row As Integer
-            Dim cols As ListViewItem
+            Dim item As ListViewItem
             If .Items.Count = 0 Then Exit Sub
             If .SelectedItems.Count = 0 Then Exit Sub
             ' The first row cannot move up, which keeps row - 1 at zero or above.
             If .SelectedItems(0).Index <= 0 Then Exit Sub
             row = .SelectedItems(0).Index
-            cols = .SelectedItems(0)
+            item = .SelectedItems(0)
             .SelectedItems(0).Remove()
-            .Items.Insert(row - 1, cols)
+            .Items.Insert(row - 1, item)
             .Items(row - 1).Focused = True
             Modified = True
         End With
